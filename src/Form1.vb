@@ -137,6 +137,9 @@ Public Class Form1
                 rs232.fAr(iC, 0) = 99
                 rs232.fAr(iC, 1) = -99
             Next iC
+            FileOpen(11, "TDSrs232.bin", OpenMode.Random, , , Len(rs232))
+            FilePut(11, rs232, 1)
+            FileClose(11)
 
         End If
 

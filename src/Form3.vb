@@ -24,7 +24,7 @@ Public Class Form3
         ReDim Log.M(19, 3)
         iFile = FreeFile()
         wLength = Len(Log)
-        FileOpen(iFile, Data.PathSlip, OpenMode.Random, Access:=OpenAccess.Default, Share:=OpenShare.Default, RecordLen:=wLength)
+        FileOpen(iFile, Data.PathSlip, OpenMode.Random, Access:=OpenAccess.Default, Share:=OpenShare.Default, RecordLength:=wLength)
         ' "/" divides as Double and CInt rounds, so a 4150-byte file of 200-byte records gives 21.
         wRec = CInt(LOF(iFile) / wLength)
         Graph(wRec, 0, iFile)
@@ -89,7 +89,7 @@ Public Class Form3
         iFile = FreeFile()
         wLength = Len(Log)
         ' Unlike Draw, the file is opened with shared access.
-        FileOpen(iFile, Data.PathSlip, OpenMode.Random, Access:=OpenAccess.Default, Share:=OpenShare.Shared, RecordLen:=wLength)
+        FileOpen(iFile, Data.PathSlip, OpenMode.Random, Access:=OpenAccess.Default, Share:=OpenShare.Shared, RecordLength:=wLength)
         wRecordMax = CInt(LOF(iFile) / wLength)
         ' Fewer than 3 records exits silently; every early exit closes the file number first.
         If wRecordMax < 3 Then
