@@ -152,7 +152,6 @@ Partial Class Form1
         'mnuFile
         '
         Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFileNew, Me.MenuFileOpen, Me.MenuFileClose, Me.TransformToolStripMenuItem})
-        Me.mnuFile.Enabled = False
         Me.mnuFile.Name = "mnuFile"
         Me.mnuFile.Size = New System.Drawing.Size(44, 24)
         Me.mnuFile.Text = "File"
@@ -177,7 +176,6 @@ Partial Class Form1
         '
         'TransformToolStripMenuItem
         '
-        Me.TransformToolStripMenuItem.Enabled = False
         Me.TransformToolStripMenuItem.Name = "TransformToolStripMenuItem"
         Me.TransformToolStripMenuItem.Size = New System.Drawing.Size(152, 24)
         Me.TransformToolStripMenuItem.Text = "Transform"
@@ -185,7 +183,6 @@ Partial Class Form1
         'MenuSetup
         '
         Me.MenuSetup.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBasic, Me.MenuSetupXBee})
-        Me.MenuSetup.Enabled = False
         Me.MenuSetup.Name = "MenuSetup"
         Me.MenuSetup.Size = New System.Drawing.Size(59, 24)
         Me.MenuSetup.Text = "Setup"
@@ -205,7 +202,6 @@ Partial Class Form1
         'MenuMeasure
         '
         Me.MenuMeasure.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuXBee, Me.MenuMCU})
-        Me.MenuMeasure.Enabled = False
         Me.MenuMeasure.Name = "MenuMeasure"
         Me.MenuMeasure.Size = New System.Drawing.Size(77, 24)
         Me.MenuMeasure.Text = "Measure"
@@ -218,14 +214,12 @@ Partial Class Form1
         '
         'MenuMCU
         '
-        Me.MenuMCU.Enabled = False
         Me.MenuMCU.Name = "MenuMCU"
         Me.MenuMCU.Size = New System.Drawing.Size(152, 24)
         Me.MenuMCU.Text = "MCU"
         '
         'MenuDelete
         '
-        Me.MenuDelete.Enabled = False
         Me.MenuDelete.Name = "MenuDelete"
         Me.MenuDelete.Size = New System.Drawing.Size(65, 24)
         Me.MenuDelete.Text = "Delete"
@@ -238,21 +232,18 @@ Partial Class Form1
         '
         'MenuCorrect
         '
-        Me.MenuCorrect.Enabled = False
         Me.MenuCorrect.Name = "MenuCorrect"
         Me.MenuCorrect.Size = New System.Drawing.Size(69, 24)
         Me.MenuCorrect.Text = "Correct"
         '
         'mnuAbout
         '
-        Me.mnuAbout.Enabled = False
         Me.mnuAbout.Name = "mnuAbout"
         Me.mnuAbout.Size = New System.Drawing.Size(62, 24)
         Me.mnuAbout.Text = "About"
         '
         'MenuHelp
         '
-        Me.MenuHelp.Enabled = False
         Me.MenuHelp.Name = "MenuHelp"
         Me.MenuHelp.Size = New System.Drawing.Size(61, 24)
         Me.MenuHelp.Text = "Help1"

@@ -86,6 +86,9 @@ Public Class Form1
             FileOpen(hFILE, "Slip.bin", OpenMode.Random, , , recLen)
             FileGet(hFILE, Data, 1)
             FileClose(hFILE)
+            Data.PathSlip = Trim(Data.PathSlip)
+            Data.PathMeas = Trim(Data.PathMeas)
+            Data.PathLog = Trim(Data.PathLog)
             txtSlip.MaxLength = 1024 * Data.Length + 1000
         End If
 
@@ -180,7 +183,7 @@ Public Class Form1
         Dim iGap As New TimeSpan(0, 1, 0)
 
         Dim vTime As DateTime = Now
-        BeeR.iDate = CInt(Format(vTime, "yyMMddHHmm"))
+        BeeR.iDate = CLng(Format(vTime, "yyMMddHHmm"))
 
         iMin = vTime.Minute
         iMin = iMin Mod rs232.iSamplingSYNC
@@ -381,7 +384,7 @@ Public Class Form1
         ToolStripProgressBar1.Value = 0
     End Sub
 
-    Private Function sDateTime(ByVal iDate As Integer)
+    Private Function sDateTime(ByVal iDate As Long)
         Dim dummy As Integer
 
         ' iDate is yyMMddHHmm. The last four digits become "HH:mm", for example 0930 becomes
@@ -389,7 +392,7 @@ Public Class Form1
         dummy = iDate Mod 10000
         Dim HHmm As String
         HHmm = dummy.ToString("00:00")
-        ' Assigning the Double back to an Integer rounds it. The HHmm fraction is at most .2359,
+        ' Assigning the Double back to a Long rounds it. The HHmm fraction is at most .2359,
         ' so the rounding never carries into the date.
         iDate = iDate / 10000
         sDateTime = iDate.ToString("00/00/00")
@@ -974,8 +977,6 @@ Public Class Form1
 
     Private Sub MenuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileNew.Click
         Dim sFileNew As String, sFileR As String
-        FileOpen(1, "test.dat", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Shared)
-        MsgBox("test", MsgBoxStyle.OkOnly)
         Dim Caption As String
         Dim style As Microsoft.VisualBasic.MsgBoxStyle
         style = MsgBoxStyle.Exclamation
@@ -1245,6 +1246,7 @@ Public Class Form1
                 XBeeMR(iI, 2) = bee_sum2 * 852.49994F
                 XBeeMR(iI, 3) = bee_sum3 * 852.49994F
                 Form2.lblReceived.Text = "Received Binary E" & (iI + 1).ToString("D")
+                Alarm1(XBeeMR, iI)
                 Exit For
             End If
         Next iI
@@ -1470,6 +1472,9 @@ Public Class Form1
         data1.Columns.Add(New DataColumn("ArLL", GetType(Integer)))
         data1.Columns.Add(New DataColumn("LqUL", GetType(Integer)))
         data1.Columns.Add(New DataColumn("LqLL", GetType(Integer)))
+        For iC As Integer = 0 To rs232.iDevice - 1
+            data1.Rows.Add(iC + 1, rs232.fAr(iC, 0), rs232.fAr(iC, 1), rs232.fLq(iC, 0), rs232.fLq(iC, 1))
+        Next iC
         Form5.DataGridView1.DataSource = data1
         Form5.DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         Form5.DataGridView1.AllowUserToAddRows = False

@@ -425,7 +425,7 @@ Public Class Form4
         End If
 
         If InStr(txtInputData.Lines(1), ":", CompareMethod.Binary) <> 0 Then
-            Meas.iDate = CInt(Val(txtInputData.Lines(1)))
+            Meas.iDate = CLng(Val(txtInputData.Lines(1)))
         End If
         txtGain.Text = ""
         For no = 1 To Meas.iMeasurement
