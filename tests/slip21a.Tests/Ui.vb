@@ -52,6 +52,55 @@ Friend Module Ui
         Answers.Enqueue({button, text})
     End Sub
 
+    ''' <summary>
+    ''' A slip file of SOKUTEI_R1 records with these yyMMddHHmm dates; record n reads n + 600
+    ''' counts on every channel of every device.
+    ''' </summary>
+    Friend Sub WriteSlip(ByVal sPath As String, ParamArray dates() As Long)
+        Dim r As New SOKUTEI_R1
+        ReDim r.M(3, 3)
+        FileOpen(9, sPath, OpenMode.Random, , , Len(r))
+        For n = 1 To dates.Length
+            r.iDate = dates(n - 1)
+            For d = 0 To 3
+                For c = 0 To 3
+                    r.M(d, c) = n + 600
+                Next
+            Next
+            FilePut(9, r, n)
+        Next
+        FileClose(9)
+    End Sub
+
+    Friend Function ReadDates(ByVal sPath As String) As Long()
+        Dim r As New SOKUTEI_R1
+        Dim dates As New List(Of Long)
+        FileOpen(9, sPath, OpenMode.Random, , , Len(r))
+        For n = 1 To CInt(LOF(9) / Len(r))
+            FileGet(9, r, n)
+            dates.Add(r.iDate)
+        Next
+        FileClose(9)
+        Return dates.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Setup > XBee with the shipped device file, then OK, as a user sets the devices up.
+    ''' </summary>
+    Friend Sub SetupDevices()
+        Forms.Form1.MenuSetupXBee.PerformClick()
+        Forms.Form7.cmdOK.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' File > Open of a slip file, answered in the file dialog.
+    ''' </summary>
+    Friend Sub OpenSlip(ByVal sPath As String)
+        Answer("Open", Path.GetFullPath(sPath))
+        Forms.Form1.MenuFileOpen.PerformClick()
+        Seen.Clear()
+    End Sub
+
     Friend Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
     End Function
@@ -75,7 +124,7 @@ Friend Module Ui
             Dim msg = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
             If a(1) IsNot Nothing Then
-                AllControls(f).First(Function(c) TypeOf c Is TextBox OrElse
+                AllControls(f).First(Function(c) c.Visible AndAlso TypeOf c Is TextBox OrElse
                     (c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).Text = a(1)
             End If
             Dim btn = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = a(0))
