@@ -25,7 +25,9 @@ Friend Class PtyPair
     ''' Starts reading count bytes from the peer; the returned process ends with them in its output.
     ''' </summary>
     Friend Function Receive(ByVal count As Integer) As Process
-        Return Process.Start(New ProcessStartInfo("timeout", "5 head -c " & count & " " & Peer) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim reader = Process.Start(New ProcessStartInfo("timeout", "5 head -c " & count & " " & Peer) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Threading.Thread.Sleep(500)
+        Return reader
     End Function
 
     Friend Sub Dispose() Implements IDisposable.Dispose

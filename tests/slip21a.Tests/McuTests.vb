@@ -1,0 +1,100 @@
+''' <summary>
+''' Job 12: the MCU / oscilloscope window.
+''' </summary>
+<TestFixture>
+Public Class McuTests
+    Private Shared Function OpenMcu() As slip21a.Form4
+        Fresh()
+        Forms.Form1.MenuMCU.PerformClick()
+        Return Forms.Form4
+    End Function
+
+    Private Shared Sub OpenPort(ByVal f4 As slip21a.Form4, ByVal pty As PtyPair)
+        f4.lstCOM.Items.Add(pty.Port)
+        f4.lstCOM.SelectedItem = pty.Port
+        f4.cmdOpen.PerformClick()
+        Assert.IsTrue(f4.msSerial.IsOpen)
+    End Sub
+
+    <Test>
+    Public Sub APickFillsTheSendBoxOutSendsItWithTheSavedDelimiterAndTheReplyShows()
+        Dim f4 = OpenMcu()
+        Using pty As New PtyPair
+            OpenPort(f4, pty)
+            f4.TabControl1.SelectedTab = f4.TabPage2
+            f4.lstH8.SelectedIndex = 4
+            CallPrivate(f4, "lstH8_SelectedIndexChanged", f4.lstH8, EventArgs.Empty)
+            Assert.AreEqual("M4?", f4.txtOutData.Text)
+            rs232.sDelimiter = "CR"
+            Dim reader = pty.Receive(4)
+            f4.cmdOut.PerformClick()
+            reader.WaitForExit()
+            Assert.AreEqual("M4?" & vbCr, reader.StandardOutput.ReadToEnd())
+            pty.Send(Text.Encoding.ASCII.GetBytes("5.12E+02" & vbCrLf))
+            Threading.Thread.Sleep(300)
+            CallPrivate(f4, "msSerial_DataReceived", f4.msSerial, Nothing)
+            Assert.AreEqual("5.12E+02" & vbCrLf, f4.txtInputData.Text)
+            f4.cmdOpen.PerformClick()
+            Assert.IsFalse(f4.msSerial.IsOpen)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub RunQueriesTheMcuAndShowsGainAndOffsetCorrectedValuesUntilStop()
+        Dim f4 = OpenMcu()
+        Dim mcu = Path.Combine(TestContext.CurrentContext.TestDirectory, "..", "..", "..", "..", "..", "stubs", "mcu.py")
+        Using pty As New PtyPair
+            OpenPort(f4, pty)
+            Dim device = Process.Start("python3", mcu & " " & pty.Peer & " 512 600")
+            Threading.Thread.Sleep(500)
+            ' Mono never raises DataReceived; this raises it while Run waits, as .NET would.
+            Dim pump As New Timer With {.Interval = 20}
+            AddHandler pump.Tick, Sub()
+                                      If f4.msSerial.IsOpen AndAlso f4.msSerial.BytesToRead > 0 Then CallPrivate(f4, "msSerial_DataReceived", f4.msSerial, Nothing)
+                                  End Sub
+            pump.Start()
+            f4.ckFlat.Checked = False
+            rs232.iMeasurement = 2
+            f4.cmdRun.PerformClick()
+            pump.Stop()
+            device.Kill()
+            ' 512 of 1023 counts is 2.502 V; / gain 2.099 + 500 mV gives 1.692 V.
+            Assert.AreEqual({"1.692", "1.897"}, f4.txtGain.Lines.Take(2).ToArray())
+            Assert.AreEqual("Stop", f4.cmdRun.Text)
+            Assert.IsTrue(f4.tmr1.Enabled)
+            f4.cmdRun.PerformClick()
+            Assert.AreEqual("Run", f4.cmdRun.Text)
+            Assert.IsFalse(f4.tmr1.Enabled)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub MeasuReadsAnOscilloscopeReplyAsPlainValues()
+        Dim f4 = OpenMcu()
+        f4.lstFlow.SelectedItem = "Hardware"
+        rs232.iMeasurement = 2
+        f4.txtInputData.Text = "2" & vbCrLf & Format(Now, "yyMMddHHmm:ss") & vbCrLf & "1.5E-01" & vbCrLf & "2.5E+00" & vbCrLf
+        Dim M = CType(f4.Measu(), Single())
+        Assert.AreEqual({0.15F, 2.5F}, M.Take(2).ToArray())
+        Assert.AreEqual("", f4.txtGain.Text)
+    End Sub
+
+    <Test>
+    Public Sub SaveStoresTheSettingsAndRefusesBadIdleTimeSamplingAndGain()
+        Dim f4 = OpenMcu()
+        f4.lstCOM.Items.Add("/dev/ttyUSB9")
+        f4.lstCOM.SelectedItem = "/dev/ttyUSB9"
+        f4.optLF.Checked = True
+        f4.txtIdle.Text = "0"
+        f4.txtSampling.Text = "0"
+        f4.txtK.Text = "0"
+        Answer("OK")
+        Answer("OK")
+        Answer("OK")
+        f4.cmdSaveParm.PerformClick()
+        Assert.AreEqual({"Illegal number: 0", "Input larger than 1" & vbCrLf & "Immediate sampling period:0", "Input positive for Gain:" & vbCrLf & "0"}, Seen.ToArray())
+        rs232 = New RS232SET
+        Restart()
+        Assert.AreEqual({"/dev/ttyUSB9", "LF", "50", "1", "2.099"}, {rs232.sCom, rs232.sDelimiter, CStr(rs232.iIdleTime), CStr(rs232.iSampling), CStr(rs232.Gain(0))})
+    End Sub
+End Class
