@@ -150,6 +150,8 @@ Public Class Form1
         If System.IO.File.Exists(sPath) = False Then
             Dim nn As String = ("Not found: " & sPath _
                                      & vbNewLine & "Open another file or click File-New")
+        Else
+            wRecordMax = FileLen(sPath) / Len(BeeR)
         End If
     End Sub
 

@@ -27,9 +27,16 @@ Public Class SlipFileTests
         ' The newest record is on the 15th at 12:00: the 15th and the 14th after 12:00 stay.
         Dim meas = File.ReadAllLines(Path.Combine(sDir, "Meas.txt"))
         Assert.AreEqual({"000005", "000004", "000003", "000002"}, meas.Skip(1).Select(Function(l) l.Substring(0, 6)).ToArray())
+        ' After a restart, Show and Delete work on the file opened before.
         Data = New SLIPSET
         Restart()
         Assert.AreEqual(Path.Combine(sDir, "a.dat"), Data.PathSlip)
+        Forms.Form1.txtShow.Text = "5"
+        Forms.Form1.cmdShow.PerformClick()
+        Assert.AreEqual("000005", Forms.Form1.txtSlip.Lines(1).Substring(0, 6))
+        Answer("OK", "1")
+        Forms.Form1.MenuDelete.PerformClick()
+        Assert.AreEqual(4, ReadDates("a.dat").Length)
     End Sub
 
     <Test>
