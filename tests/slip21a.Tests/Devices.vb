@@ -52,6 +52,16 @@ Friend Module Frames
     End Function
 
     ''' <summary>
+    ''' Measure > XBee, then Receive on the port of the pty pair.
+    ''' </summary>
+    Friend Sub StartReceive(ByVal pty As PtyPair)
+        rs232.sComZ = pty.Port
+        Forms.Form1.MenuXBee.PerformClick()
+        Forms.Form2.cmdCOM.PerformClick()
+        Assert.IsTrue(Forms.Form1.msSerialZ.IsOpen)
+    End Sub
+
+    ''' <summary>
     ''' Hands the frames to the main window byte by byte, as its serial handler does.
     ''' </summary>
     Friend Sub Feed(ParamArray frames As Byte()())

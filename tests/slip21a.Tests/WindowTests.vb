@@ -8,10 +8,7 @@ Public Class WindowTests
         Fresh()
         Dim f1 = Forms.Form1
         Using pty As New PtyPair
-            rs232.sComZ = pty.Port
-            f1.MenuXBee.PerformClick()
-            Forms.Form2.cmdCOM.PerformClick()
-            Assert.IsTrue(f1.msSerialZ.IsOpen)
+            StartReceive(pty)
             f1.MenuFileClose.PerformClick()
             Assert.IsFalse(f1.msSerialZ.IsOpen)
             Assert.IsTrue(f1.IsDisposed)

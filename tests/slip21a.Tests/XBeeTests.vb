@@ -15,10 +15,7 @@ Public Class XBeeTests
         SetupDevices()
         Dim f1 = Forms.Form1
         Using pty As New PtyPair
-            rs232.sComZ = pty.Port
-            f1.MenuXBee.PerformClick()
-            Forms.Form2.cmdCOM.PerformClick()
-            Assert.IsTrue(f1.msSerialZ.IsOpen)
+            StartReceive(pty)
             Assert.IsFalse(f1.mnuFile.Enabled OrElse f1.MenuSetup.Enabled OrElse f1.MenuDelete.Enabled OrElse Forms.Form3.cmdDraw.Enabled)
             pty.Send(Device1)
             For i = 1 To 50
