@@ -61,6 +61,11 @@ Partial Class Form1
         Me.lblM1 = New System.Windows.Forms.Label()
         Me.lblM2 = New System.Windows.Forms.Label()
         Me.lblM0 = New System.Windows.Forms.Label()
+        Me.ckM0 = New System.Windows.Forms.CheckBox()
+        Me.ckM1 = New System.Windows.Forms.CheckBox()
+        Me.ckM2 = New System.Windows.Forms.CheckBox()
+        Me.ckM3 = New System.Windows.Forms.CheckBox()
+        Me.ckM4 = New System.Windows.Forms.CheckBox()
         Me.tmrList = New System.Windows.Forms.Timer(Me.components)
         Me.fraShow.SuspendLayout()
         Me.MenuStrip1.SuspendLayout()
@@ -369,6 +374,56 @@ Partial Class Form1
         Me.lblM0.TabIndex = 22
         Me.lblM0.Text = "M0"
         '
+        'ckM0
+        '
+        Me.ckM0.AutoSize = True
+        Me.ckM0.Location = New System.Drawing.Point(1171, 455)
+        Me.ckM0.Name = "ckM0"
+        Me.ckM0.Size = New System.Drawing.Size(45, 19)
+        Me.ckM0.TabIndex = 23
+        Me.ckM0.Text = "M0"
+        Me.ckM0.UseVisualStyleBackColor = True
+        '
+        'ckM1
+        '
+        Me.ckM1.AutoSize = True
+        Me.ckM1.Location = New System.Drawing.Point(1171, 480)
+        Me.ckM1.Name = "ckM1"
+        Me.ckM1.Size = New System.Drawing.Size(45, 19)
+        Me.ckM1.TabIndex = 24
+        Me.ckM1.Text = "M1"
+        Me.ckM1.UseVisualStyleBackColor = True
+        '
+        'ckM2
+        '
+        Me.ckM2.AutoSize = True
+        Me.ckM2.Location = New System.Drawing.Point(1171, 505)
+        Me.ckM2.Name = "ckM2"
+        Me.ckM2.Size = New System.Drawing.Size(45, 19)
+        Me.ckM2.TabIndex = 25
+        Me.ckM2.Text = "M2"
+        Me.ckM2.UseVisualStyleBackColor = True
+        '
+        'ckM3
+        '
+        Me.ckM3.AutoSize = True
+        Me.ckM3.Location = New System.Drawing.Point(1171, 530)
+        Me.ckM3.Name = "ckM3"
+        Me.ckM3.Size = New System.Drawing.Size(45, 19)
+        Me.ckM3.TabIndex = 26
+        Me.ckM3.Text = "M3"
+        Me.ckM3.UseVisualStyleBackColor = True
+        '
+        'ckM4
+        '
+        Me.ckM4.AutoSize = True
+        Me.ckM4.Location = New System.Drawing.Point(1171, 555)
+        Me.ckM4.Name = "ckM4"
+        Me.ckM4.Size = New System.Drawing.Size(45, 19)
+        Me.ckM4.TabIndex = 27
+        Me.ckM4.Text = "M4"
+        Me.ckM4.UseVisualStyleBackColor = True
+        '
         'tmrList
         '
         '
@@ -377,6 +432,11 @@ Partial Class Form1
         Me.AutoScaleDimensions = New System.Drawing.SizeF(120.0!, 120.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.ClientSize = New System.Drawing.Size(573, 244)
+        Me.Controls.Add(Me.ckM4)
+        Me.Controls.Add(Me.ckM3)
+        Me.Controls.Add(Me.ckM2)
+        Me.Controls.Add(Me.ckM1)
+        Me.Controls.Add(Me.ckM0)
         Me.Controls.Add(Me.lblM0)
         Me.Controls.Add(Me.lblM2)
         Me.Controls.Add(Me.lblM1)
@@ -441,5 +501,10 @@ Partial Class Form1
     Friend WithEvents MenuBasic As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuSetupXBee As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmrList As System.Windows.Forms.Timer
+    Friend WithEvents ckM0 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckM1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckM2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckM3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckM4 As System.Windows.Forms.CheckBox
 
 End Class

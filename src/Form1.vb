@@ -39,6 +39,7 @@ Public Class Form1
         ToolStripStatusLabel3.Text = "CHRs: "
         lblLatest.Text = "Latest: "
         cmdMCU.Enabled = False
+        ckM.AddRange({ckM0, ckM1, ckM2, ckM3, ckM4})
         flagAlarm = False
 
         ' Slip.bin holds a single random-access record of Data, whose length is Len(Data). If the

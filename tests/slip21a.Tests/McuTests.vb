@@ -97,4 +97,38 @@ Public Class McuTests
         Restart()
         Assert.AreEqual({"/dev/ttyUSB9", "LF", "50", "1", "2.099"}, {rs232.sCom, rs232.sDelimiter, CStr(rs232.iIdleTime), CStr(rs232.iSampling), CStr(rs232.Gain(0))})
     End Sub
+
+    <Test>
+    Public Sub McuRecStopAsksForAMeasurementThenLocksTheFileMenusWhileRecording()
+        Dim f4 = OpenMcu()
+        Using pty As New PtyPair
+            OpenPort(f4, pty)
+            Dim f1 = Forms.Form1
+            Dim seenStates As New List(Of String)
+            Dim state = Function() String.Join(" ", f1.cmdMCU.BackColor.Name, f1.tmrClock.Enabled, f1.mnuFile.Enabled, f1.MenuSetup.Enabled, f1.MenuDelete.Enabled, f1.fraShow.Enabled)
+            ' Run (SYNC) waits in its loop; the clicks come in while it waits, as a user's do.
+            Dim clicks As New Timer With {.Interval = 1}
+            AddHandler clicks.Tick, Sub()
+                                        clicks.Stop()
+                                        Answer("OK")
+                                        f1.cmdMCU.PerformClick()
+                                        f1.cmdMCU.PerformClick()
+                                        f1.ckM2.Checked = True
+                                        f1.cmdMCU.PerformClick()
+                                        seenStates.Add(state())
+                                        seenStates.Add(f1.lblStartTime.Text)
+                                        f1.cmdMCU.PerformClick()
+                                        seenStates.Add(state())
+                                        f4.cmdRun.PerformClick()
+                                    End Sub
+            f4.ckFlat.Checked = True
+            clicks.Start()
+            f4.cmdRun.PerformClick()
+            Assert.AreEqual({"Check one Measurement at least"}, Seen.ToArray())
+            Assert.AreEqual("LightCoral True False False False False", seenStates(0))
+            Assert.AreEqual(Format(vStart, "HH:mm MMM/dd"), seenStates(1))
+            Assert.AreEqual("LightCyan False True True True True", seenStates(2))
+            Assert.IsTrue(f1.Visible)
+        End Using
+    End Sub
 End Class
