@@ -151,6 +151,7 @@ Public Class Form1
         If System.IO.File.Exists(sPath) = False Then
             Dim nn As String = ("Not found: " & sPath _
                                      & vbNewLine & "Open another file or click File-New")
+            MsgBox(nn, MsgBoxStyle.Exclamation)
         Else
             wRecordMax = FileLen(sPath) / Len(BeeR)
         End If
@@ -651,7 +652,7 @@ Public Class Form1
         Dim MeasR1, R1 As New SOKUTEI_R1
         Dim sHead As New System.Text.StringBuilder
         Dim s As New System.Text.StringBuilder
-        ReDim MeasR1.M(2, 3)
+        ReDim MeasR1.M(rs232.iDevice - 1, 3)
         sHead = Label()  'Record mmddhhmm XM1 XM2 XM3 M4
         s.Append(sHead)
         FileGet(iFile, MeasR1, RecMax)
@@ -1020,7 +1021,7 @@ Public Class Form1
         Dim iRecord As Integer
         ReDim MeasR1.M(rs232.iDevice - 1, 3)
         sR1 = New IO.FileInfo(Data.PathSlip)
-        FileName(Data.PathSlip)
+        FileName((Data.PathSlip))
         iLen = Len(MeasR1)
         iRecMax = CInt(sR1.Length / iLen)
 
@@ -1360,6 +1361,7 @@ Public Class Form1
             FileOpen([iF], strFile, OpenMode.Random, , OpenShare.Shared, iLen)
         Catch ex As Exception
             MsgBox(ex.Message & " SlipBR1")
+            Exit Sub
         End Try
 
         If FileLen(strFile) = 0 Then
@@ -1540,7 +1542,7 @@ Public Class Form1
                     ListR(wRecordMax, [iF], rs232.iDevice)
                 Else : txtSlip.Text = ""
                 End If
-                FileName(Dlog.FileName)
+                FileName((Dlog.FileName))
 
                 sNew = InputBox("Input new filename to create", "", Dlog.FileName)
                 If System.IO.File.Exists(sNew) Then
@@ -1647,10 +1649,12 @@ Public Class Form1
         Dim iC As Integer
         For iC = 0 To 3
             Form4.lstGain.Items(iC) = rs232.Gain(iC) 'K
+            Form4.lstADC.Items(iC) = rs232.ADC_Offset(iC, 0)
         Next iC
         Form4.lstADC.SelectedIndex = 0
         Form4.lstGain.SelectedIndex = 0 'K
         Form4.txtK.Text = rs232.Gain(0)
+        Form4.txtADC.Text = rs232.ADC_Offset(0, 0)
         Form4.txtIdle.Text = CStr(rs232.iIdleTime)
         ' Only the first character of sSpeed is used: "4800" gives 4, "9600" gives 9 and "19200"
         ' gives 1. Any other speed leaves BaudRate unchanged.
@@ -1687,6 +1691,7 @@ Public Class Form1
         Form4.lstCOM.SelectedItem = rs232.sCom
         Form4.cmdOpen.Text = Form4.lstCOM.SelectedItem
 
+        Form4.lstFlow.Items.Clear()
         Form4.lstFlow.Items.Add("Hardware")
         Form4.lstFlow.Items.Add("None")
 
@@ -1711,6 +1716,7 @@ Public Class Form1
         Form4.ckFlat.Checked = rs232.Flat
         If rs232.Flat Then Form4.txtSampling.Enabled = False
         Form4.txtSampling.Text = CStr(rs232.iSampling)
+        Form4.lstSampling.Items.Clear()
         Form4.lstSampling.Items.Add(1)
         Form4.lstSampling.Items.Add(2)
         Form4.lstSampling.Items.Add(3)
@@ -1723,6 +1729,7 @@ Public Class Form1
         Form4.lstSampling.Items.Add(30)
         Form4.lstSampling.Items.Add(60)
         Form4.lstSampling.SelectedItem = rs232.iSamplingSYNC
+        Form4.lstMeas.Items.Clear()
         Form4.lstMeas.Items.Add(1)
         Form4.lstMeas.Items.Add(2)
         Form4.lstMeas.Items.Add(3)
@@ -1730,6 +1737,7 @@ Public Class Form1
         Form4.lstMeas.SelectedItem = rs232.iMeasurement
 
         'lstCQ
+        Form4.lstCQ.Items.Clear()
         Form4.lstCQ.Items.Add("BUSY?")
         Form4.lstCQ.Items.Add("CLEARM")
         Form4.lstCQ.Items.Add("CH1?")
@@ -1764,6 +1772,7 @@ Public Class Form1
         Form4.lstCQ.Items.Add("2.5s")
         Form4.lstCQ.Items.Add("5s")
         'lstVolt
+        Form4.lstVolt.Items.Clear()
         Form4.lstVolt.Items.Add("2mV")
         Form4.lstVolt.Items.Add("5mV")
         Form4.lstVolt.Items.Add("10mV")
@@ -1777,6 +1786,7 @@ Public Class Form1
         Form4.lstVolt.Items.Add("5V")
         Form4.lstVolt.Items.Add("10V")
         ' lstH8
+        Form4.lstH8.Items.Clear()
         Form4.lstH8.Items.Add("BUSY?")
         Form4.lstH8.Items.Add("M1?")
         Form4.lstH8.Items.Add("M2?")
@@ -1860,22 +1870,23 @@ Public Class Form1
         Form7.Show()
         MenuSetupXBee.Enabled = False
 
-        Dim sr As New IO.StreamReader("Slip21-Device.txt")
+        Using sr As New IO.StreamReader("Slip21-Device.txt")
         Dim s As New System.Text.StringBuilder
-        ' Clearing iSDL first means devices removed from the file do not linger. At most 20
-        ' end-device lines fit.
+        ' Clearing iSDL first means devices removed from the file do not linger. At most four end
+        ' devices fit, one per row of XBeeMR and of a record.
         ReDim rs232.iSDL(19, 1)
         i = 0
         iCoord = 0
         Do While sr.Peek() > -1
             Dim obtStr As String = sr.ReadLine
             Form7.txtDevice.Text = Form7.txtDevice.Text & obtStr & vbNewLine
-            ' An empty line throws here, because Chars(0) does not exist.
-            btty = obtStr.Chars(0)
+            ' An empty line gives Chr(0), which no Case takes.
+            btty = Microsoft.VisualBasic.Left(obtStr, 1)
             iLenCo = obtStr.Length()
             Select Case btty
                 Case "e"c, "E"c
                     If iLenCo < 14 Then : MsgBox("End device line is short") : Exit Do : End If
+                    If i > UBound(XBeeMR) Then : MsgBox("Too many end devices") : Exit Do : End If
                     i = i + 1 ' EndDevice +1
                     ' In an end-device line, characters 2 to 9 are the hex address and characters
                     ' 11 to 13 are the three-digit column flag used by Label and Collect. That is
@@ -1892,9 +1903,9 @@ Public Class Form1
                     Form7.lblCoord.Text = "Coordinator: " & obtStr.Substring(2, 8)
             End Select
         Loop
-        sr.Close()
+        End Using
         ' The number of devices becomes the number of end-device lines read, even if the loop was
-        ' left early because a line was too short.
+        ' left early because a line was too short or a device too many.
         rs232.iDevice = CShort(i)
         Form7.lblDevice.Text = "Devices: " & Str(rs232.iDevice)
     End Sub

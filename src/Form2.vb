@@ -39,6 +39,8 @@ Public Class Form2
                 cmdCOM.BackColor = Color.LightCoral
             Catch ex As Exception
                 MsgBox(ex.Message & " cmdCOM")
+                XBeeClose()
+                Exit Sub
             End Try
             Form1.tmrList.Enabled = True
         End If
@@ -79,6 +81,7 @@ Public Class Form2
         Form1.tmrClock.Enabled = False
         Form1.tmrList.Enabled = False
         Form1.MenuXBee.Enabled = True
+        Form1.MenuSetupXBee.Enabled = True
         RecIni2()
     End Sub
 End Class

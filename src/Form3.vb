@@ -27,7 +27,7 @@ Public Class Form3
         FileOpen(iFile, Data.PathSlip, OpenMode.Random, Access:=OpenAccess.Default, Share:=OpenShare.Default, RecordLength:=wLength)
         ' "/" divides as Double and CInt rounds, so a 4150-byte file of 200-byte records gives 21.
         wRec = CInt(LOF(iFile) / wLength)
-        Graph(wRec, 0, iFile)
+        Graph(wRec, 1, iFile)
         FileClose(iFile)
     End Sub
     Private Sub Graph(ByVal iRecordIni As Integer, ByVal iRecordEnd As Integer, ByVal iFile As Integer)
@@ -91,6 +91,9 @@ Public Class Form3
         ' Unlike Draw, the file is opened with shared access.
         FileOpen(iFile, Data.PathSlip, OpenMode.Random, Access:=OpenAccess.Default, Share:=OpenShare.Shared, RecordLength:=wLength)
         wRecordMax = CInt(LOF(iFile) / wLength)
+        ' All records are drawn, from the last down to the first.
+        wRecord = wRecordMax
+        wRec = 1
         ' Fewer than 3 records exits silently; every early exit closes the file number first.
         If wRecordMax < 3 Then
             FileClose(iFile)

@@ -70,6 +70,7 @@ Public Class Form4
 
         iVal = CType(Val(Trim(txtADC.Text)), System.Int32)
         lstADC.Items(lstADC.SelectedIndex) = iVal
+        rs232.ADC_Offset(lstADC.SelectedIndex, 0) = iVal
 
         ''Save baudrate, Flat&sync and COM
 
@@ -115,6 +116,11 @@ Public Class Form4
                 cmdOpen.BackColor = Color.LightCoral
             Catch ex As Exception
                 MsgBox(ex.Message)
+                cmdRun.Enabled = False
+                cmdOut.Enabled = False
+                fraSpeed.Enabled = True
+                lstCOM.Enabled = True
+                lstFlow.Enabled = True
             End Try
         End If
     End Sub
@@ -356,9 +362,9 @@ Public Class Form4
     End Sub
 
     ''' <summary>
-    ''' Blocks until the reply is complete. Every iIdleTime ms it reads txtInputData, and DoEvents
-    ''' lets DataReceived keep appending to it. Returns four Singles boxed as Object, so callers
-    ''' cast to Single().
+    ''' Blocks until the reply is complete or Stop is pressed. Every iIdleTime ms it reads
+    ''' txtInputData, and DoEvents lets DataReceived keep appending to it. Returns four Singles
+    ''' boxed as Object, so callers cast to Single().
     ''' </summary>
     Public Function Measu() As Object
 
@@ -418,6 +424,7 @@ Public Class Form4
                 End If
             End If
             Application.DoEvents()
+            If flagStop = 1 Then Return M
         Loop
         Meas.iMeasurement = CShort(txtInputData.Lines(0))
         If Meas.iMeasurement <> rs232.iMeasurement Then
@@ -630,8 +637,8 @@ Public Class Form4
     End Sub
 
     Private Sub lstMeas_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstMeas.SelectedIndexChanged
-        Dim iMeasurement As Integer
-        If lstMeas.SelectedItem = iMeasurement Then
+        Dim iMeasurement As Integer = CInt(lstMeas.SelectedItem)
+        If iMeasurement > 0 Then
             rs232.iMeasurement = iMeasurement
         End If
     End Sub

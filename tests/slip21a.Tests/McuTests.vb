@@ -69,6 +69,44 @@ Public Class McuTests
     End Sub
 
     <Test>
+    Public Sub StopEndsARunWhoseReplyNeverComes()
+        Dim f4 = OpenMcu()
+        Using pty As New PtyPair
+            OpenPort(f4, pty)
+            Dim hung = False
+            Dim stopper As New Timer With {.Interval = 300}
+            AddHandler stopper.Tick, Sub()
+                                         If f4.cmdRun.Text = "Stop" Then
+                                             f4.cmdRun.PerformClick()
+                                         Else
+                                             ' Still waiting after Stop: a whole reply lets the test end.
+                                             hung = True
+                                             f4.txtInputData.Text = "1" & vbCrLf & "-" & vbCrLf & "M1?" & vbCrLf & "5.12E+02" & vbCrLf
+                                         End If
+                                     End Sub
+            f4.ckFlat.Checked = False
+            rs232.iMeasurement = 1
+            stopper.Start()
+            f4.cmdRun.PerformClick()
+            stopper.Stop()
+            Assert.IsFalse(hung)
+            Assert.AreEqual("Run", f4.cmdRun.Text)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub OpeningAMissingPortLeavesRunAndOutOffAndThePortChoiceFree()
+        Dim f4 = OpenMcu()
+        f4.lstCOM.Items.Add("/tmp/slip21a-no-such-port")
+        f4.lstCOM.SelectedItem = "/tmp/slip21a-no-such-port"
+        Answer("OK")
+        f4.cmdOpen.PerformClick()
+        Assert.AreEqual(1, Seen.Count)
+        Assert.IsFalse(f4.cmdRun.Enabled OrElse f4.cmdOut.Enabled)
+        Assert.IsTrue(f4.lstCOM.Enabled AndAlso f4.lstFlow.Enabled AndAlso f4.fraSpeed.Enabled)
+    End Sub
+
+    <Test>
     Public Sub MeasuReadsAnOscilloscopeReplyAsPlainValues()
         Dim f4 = OpenMcu()
         f4.lstFlow.SelectedItem = "Hardware"
@@ -88,6 +126,9 @@ Public Class McuTests
         f4.txtIdle.Text = "0"
         f4.txtSampling.Text = "0"
         f4.txtK.Text = "0"
+        Assert.AreEqual({"500", "500"}, {f4.txtADC.Text, CStr(f4.lstADC.Items(1))})
+        f4.lstADC.SelectedIndex = 1
+        f4.txtADC.Text = "450"
         Answer("OK")
         Answer("OK")
         Answer("OK")
@@ -96,6 +137,7 @@ Public Class McuTests
         rs232 = New RS232SET
         Restart()
         Assert.AreEqual({"/dev/ttyUSB9", "LF", "50", "1", "2.099"}, {rs232.sCom, rs232.sDelimiter, CStr(rs232.iIdleTime), CStr(rs232.iSampling), CStr(rs232.Gain(0))})
+        Assert.AreEqual({500, 450}, {rs232.ADC_Offset(0, 0), rs232.ADC_Offset(1, 0)})
     End Sub
 
     <Test>

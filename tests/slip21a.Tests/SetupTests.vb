@@ -92,4 +92,14 @@ Public Class SetupTests
         Assert.AreEqual({"End device line is short"}, Seen.ToArray())
         Assert.AreEqual(1, rs232.iDevice)
     End Sub
+
+    <Test>
+    Public Sub XBeeSetupSkipsABlankLineAndRefusesAFifthDevice()
+        Fresh()
+        File.WriteAllText("Slip21-Device.txt", "C 0013A200" & vbLf & vbLf & String.Concat(Enumerable.Range(1, 5).Select(Function(n) "E 40A0C00" & n & " 111" & vbLf)))
+        Answer("OK")
+        Forms.Form1.MenuSetupXBee.PerformClick()
+        Assert.AreEqual({"Too many end devices"}, Seen.ToArray())
+        Assert.AreEqual(4, rs232.iDevice)
+    End Sub
 End Class

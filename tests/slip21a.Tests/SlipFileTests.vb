@@ -158,5 +158,13 @@ Public Class SlipFileTests
         f1.MenuDelete.PerformClick()
         Assert.Contains("Too large Rec No 9", Seen)
         Assert.AreEqual(4, ReadDates("a.dat").Length)
+        ' A slip file in another folder, its path written the Windows way, is the one changed.
+        Directory.CreateDirectory("d")
+        WriteSlip(Path.Combine("d", "a.dat"), Five)
+        Data.PathSlip = Path.GetFullPath(".") & "\d\a.dat"
+        Answer("OK", "1")
+        f1.MenuDelete.PerformClick()
+        Assert.AreEqual(4, ReadDates(Path.Combine("d", "a.dat")).Length)
+        Assert.AreEqual(4, ReadDates("a.dat").Length)
     End Sub
 End Class

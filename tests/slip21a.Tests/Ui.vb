@@ -31,7 +31,8 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Ends every window and starts the main window again in the same folder.
+    ''' Ends every window and starts the main window again in the same folder. The start's
+    ''' "Not found" message, when no slip file is there yet, is closed and forgotten.
     ''' </summary>
     Friend Sub Restart()
         FileClose()
@@ -43,6 +44,7 @@ Friend Module Ui
         Next
         Forms.Form1.Show()
         Application.DoEvents()
+        Seen.Clear()
     End Sub
 
     ''' <summary>

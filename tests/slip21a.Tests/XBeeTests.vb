@@ -33,6 +33,26 @@ Public Class XBeeTests
     End Sub
 
     <Test>
+    Public Sub ReceiveOnAMissingPortUndoesTheRunAndCloseWhileReceivingFreesSetup()
+        Fresh()
+        SetupDevices()
+        Dim f1 = Forms.Form1
+        rs232.sComZ = "/tmp/slip21a-no-such-port"
+        f1.MenuXBee.PerformClick()
+        Answer("OK")
+        Forms.Form2.cmdCOM.PerformClick()
+        StringAssert.EndsWith(" cmdCOM", Seen.Single())
+        Assert.IsFalse(f1.tmrList.Enabled OrElse f1.tmrClock.Enabled)
+        Assert.IsTrue(f1.mnuFile.Enabled AndAlso f1.MenuSetup.Enabled AndAlso f1.MenuDelete.Enabled AndAlso f1.MenuSetupXBee.Enabled)
+        Using pty As New PtyPair
+            StartReceive(pty)
+            Forms.Form2.cmdClose.PerformClick()
+            Assert.IsFalse(f1.msSerialZ.IsOpen)
+            Assert.IsTrue(f1.MenuSetupXBee.Enabled AndAlso f1.MenuXBee.Enabled)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub FramesAreAveragedOverThePacketsAndGoToTheDeviceWithThatAddress()
         Fresh()
         SetupDevices()
@@ -68,12 +88,19 @@ Public Class XBeeTests
     End Sub
 
     <Test>
-    Public Sub TheChartWindowIsCreatedAsReceiveDoesAndClipRuns()
+    Public Sub TheChartWindowIsCreatedAsReceiveDoesClipRunsAndDrawReadsEveryRecord()
         Fresh()
         Forms.Form3.cmdDraw.Enabled = False
         Forms.Form3.Show()
         Assert.IsTrue(Forms.Form3.Visible)
         ' Mono's clipboard hands no image back, so this checks that the picture is made and put.
         Forms.Form3.cmdClip.PerformClick()
+        ' Draw reads the records of the slip file down to the first, and says nothing.
+        WriteSlip("a.dat", Enumerable.Range(0, 14).Select(Function(i) 2612150900L + i).ToArray())
+        OpenSlip("a.dat")
+        Forms.Form3.cmdDraw.Enabled = True
+        Forms.Form3.cmdDraw.PerformClick()
+        CallPrivate(Forms.Form3, "Draw")
+        Assert.AreEqual(0, Seen.Count, String.Join(" ", Seen))
     End Sub
 End Class
