@@ -7,7 +7,8 @@ Public Class Form4
     Private Property UriComponents As Object
     ''' <summary>
     ''' Each field is checked on its own. A rejected field keeps its old rs232 value while the rest
-    ''' are still saved. lstCOM, lstGain, lstADC and lstMeas each need a selected item.
+    ''' are still saved. lstGain, lstADC and lstMeas each need a selected item; with no port picked
+    ''' in lstCOM, an empty port name is stored.
     ''' </summary>
     Private Sub cmdSaveParm_Click(sender As Object, e As EventArgs) Handles cmdSaveParm.Click
 
@@ -78,7 +79,7 @@ Public Class Form4
 
 
         rs232.Flat = ckFlat.Checked
-        rs232.sCom = lstCOM.SelectedItem.ToString
+        rs232.sCom = CStr(lstCOM.SelectedItem)
         rs232.iMeasurement = CType(lstMeas.SelectedItem, Integer)
 
         ' Writes rs232 as record 1 of a random-access file in the current folder, with the record

@@ -120,6 +120,8 @@ Public Class McuTests
     <Test>
     Public Sub SaveStoresTheSettingsAndRefusesBadIdleTimeSamplingAndGain()
         Dim f4 = OpenMcu()
+        ' The saved COM1 is not among the ports here, so none is picked: Save still stores.
+        f4.cmdSaveParm.PerformClick()
         f4.lstCOM.Items.Add("/dev/ttyUSB9")
         f4.lstCOM.SelectedItem = "/dev/ttyUSB9"
         f4.optLF.Checked = True
