@@ -17,7 +17,6 @@ Public Class Form2
     Private Sub cmdCOM_Click(sender As System.Object, e As System.EventArgs) Handles cmdCOM.Click
         If Form1.msSerialZ.IsOpen = True Then
             XBeeClose()
-            Form1.MenuSetupXBee.Enabled = True
         Else
             ' PortName is set here because SerialPort refuses a port name change while the port is
             ' open.
