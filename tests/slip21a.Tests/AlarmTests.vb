@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 10: the Alarm window's settings, and one mail when a received value passes a limit.
+''' The Alarm window's settings, and one mail when a received value passes a limit.
 ''' </summary>
 <TestFixture>
 Public Class AlarmTests

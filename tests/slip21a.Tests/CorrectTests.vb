@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 11: the ADC offsets of Correct, kept and used by the listing.
+''' The ADC offsets of Correct, kept and used by the listing.
 ''' </summary>
 <TestFixture>
 Public Class CorrectTests

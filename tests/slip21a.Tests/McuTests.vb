@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 12: the MCU / oscilloscope window.
+''' The MCU / oscilloscope window.
 ''' </summary>
 <TestFixture>
 Public Class McuTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 7 and 8: Setup > Basic and Setup > XBee, kept across a restart.
+''' Setup > Basic and Setup > XBee, kept across a restart.
 ''' </summary>
 <TestFixture>
 Public Class SetupTests

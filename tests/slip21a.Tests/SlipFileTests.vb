@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 1-5: open, show, new, transform and delete a slip file.
+''' Open, show, new, transform and delete a slip file.
 ''' </summary>
 <TestFixture>
 Public Class SlipFileTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 6, 13 and 14: Exit, About and Help.
+''' Exit, About and Help.
 ''' </summary>
 <TestFixture>
 Public Class WindowTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 9: XBee receive and record, through the port, the frame parsing and the recording timer.
+''' XBee receive and record, through the port, the frame parsing and the recording timer.
 ''' </summary>
 <TestFixture>
 Public Class XBeeTests
