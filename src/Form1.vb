@@ -208,7 +208,6 @@ Public Class Form1
     ''' channels. It appends the result to Meas.txt and returns the same text.
     ''' </summary>
     Private Function Kyokuchi()
-        Const KEISU As Single = 0.0011730206
         Dim i As Integer
         Dim iLen As Integer
         Dim iFileR1 As Integer
@@ -285,7 +284,6 @@ Public Class Form1
         Dim i As Integer
         Dim iAr, iLq As Single
         Dim TT As Single
-        Const KEISU As Single = 0.0011730205733329058
 
         sText.Append("" & Format(iRecord, "000000"))
         Dim sDate As String = CStr(sDateTime(MeasR1.iDate))
