@@ -149,9 +149,8 @@ Public Class Form1
 
         sPath = Trim(Data.PathSlip)
         If System.IO.File.Exists(sPath) = False Then
-            Dim nn As String = ("Not found: " & sPath _
-                                     & vbNewLine & "Open another file or click File-New")
-            MsgBox(nn, MsgBoxStyle.Exclamation)
+            MsgBox("Not found: " & sPath _
+                                     & vbNewLine & "Open another file or click File-New", MsgBoxStyle.Exclamation)
         Else
             wRecordMax = FileLen(sPath) / Len(BeeR)
         End If
@@ -160,7 +159,7 @@ Public Class Form1
     Private Sub tmrClock_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrClock.Tick
         ' The first tick uses the designer interval, and every tick after that uses 500 ms.
         tmrClock.Interval = 500
-        lblTime.Text = CStr(Format(Now(), "HH:mm:ss"))
+        lblTime.Text = Format(Now(), "HH:mm:ss")
         ' DateDiff counts whole minutes, so the display moves in steps of 0.02 h. For example, 90
         ' minutes shows "1.50 [h]".
         lblElapsed.Text = Format(DateDiff("n", vStart, Now) / 60.0#, "0.00") _
@@ -217,8 +216,8 @@ Public Class Form1
         Dim MinLq, MaxLq As Integer
         Dim MaxSn, MinSn As Integer
         Dim iDate As Integer
-        Dim VoltSn, VoltLq, VoltAr As Single
-        Dim TempLq, TempAr As Single
+        Dim VoltMax, VoltMin, VoltAr As Single
+        Dim TempMax, TempMin As Single
         Dim MeasR1 As SOKUTEI_R1
         Dim sText As New System.Text.StringBuilder
 
@@ -251,21 +250,19 @@ Public Class Form1
             If MeasR1.M(0, 2) < MinLq Then MinLq = MeasR1.M(0, 2)
         Next i
 
-        VoltSn = KEISU * MaxSn
-        ' VoltLq here holds the Sn minimum, and on the next lines TempLq and TempAr hold the
-        ' maximum and minimum of one channel.
-        VoltLq = KEISU * MinSn
+        VoltMax = KEISU * MaxSn
+        VoltMin = KEISU * MinSn
         lblM0.Text = "01Sn " & "[V]" & vbNewLine _
-    & VoltSn.ToString(" 0.00;-0.00") & VoltLq.ToString("  0.00; -0.00")
+    & VoltMax.ToString(" 0.00;-0.00") & VoltMin.ToString("  0.00; -0.00")
         ' For example, 0.75 V gives (0.75 - 0.5) × 100 = 25.0.
-        TempLq = (KEISU * MaxAr - 0.5) * 100
-        TempAr = (KEISU * MinAr - 0.5) * 100
+        TempMax = (KEISU * MaxAr - 0.5) * 100
+        TempMin = (KEISU * MinAr - 0.5) * 100
         lblM1.Text = ("01Ar " & "[C]") & vbNewLine _
- & (TempLq.ToString(" 0.0;-0.0") & TempAr.ToString("  0.0; -0.0"))
-        TempLq = (KEISU * MaxLq - 0.5) * 100
-        TempAr = (KEISU * MinLq - 0.5) * 100
+ & (TempMax.ToString(" 0.0;-0.0") & TempMin.ToString("  0.0; -0.0"))
+        TempMax = (KEISU * MaxLq - 0.5) * 100
+        TempMin = (KEISU * MinLq - 0.5) * 100
         lblM2.Text = ("01Lq " & "[C]") & vbNewLine _
-        & (TempLq.ToString(" 0.0;-0.0") & TempAr.ToString("  0.0; -0.0"))
+        & (TempMax.ToString(" 0.0;-0.0") & TempMin.ToString("  0.0; -0.0"))
         FileClose(iFileR1) 'Slip
 
         sText = sText.Append(lblM0.Text & vbNewLine)
@@ -282,7 +279,7 @@ Public Class Form1
 
     Private Sub Collect(ByRef sText As System.Text.StringBuilder, ByVal MeasR1 As SOKUTEI_R1, iRecord As Integer)
         Dim i As Integer
-        Dim iAr, iLq As Single
+        Dim TempAr, TempLq As Single
         Dim TT As Single
 
         sText.Append("" & Format(iRecord, "000000"))
@@ -296,12 +293,12 @@ Public Class Form1
             ' Ar and Lq; 11 shows Ar and Lq; 100 shows Sn and Ar.
             If rs232.iSDL(i, 1) / 10 >= 1 Then
                 TT = KEISU * MeasR1.M(i, 1)
-                iAr = VoltToTemp(TT, rs232.ADC_Offset(i, 0))
-                If iAr > -10 Then
+                TempAr = VoltToTemp(TT, rs232.ADC_Offset(i, 0))
+                If TempAr > -10 Then
                     ' This keeps the column five characters wide. For example, 23.4 gives " 23.4",
                     ' -5.2 gives " -5.2", and -12.3 uses the second pattern to give " -012".
-                    sText.Append(iAr.ToString("00.0;-0.0").PadLeft(5))
-                Else sText.Append(iAr.ToString("00.0;-000").PadLeft(5))
+                    sText.Append(TempAr.ToString("00.0;-0.0").PadLeft(5))
+                Else sText.Append(TempAr.ToString("00.0;-000").PadLeft(5))
                 End If
             End If
         Next i
@@ -309,10 +306,10 @@ Public Class Form1
         For i = 0 To rs232.iDevice - 1
             If (rs232.iSDL(i, 1) Mod 10) = 1 Then
                 TT = KEISU * MeasR1.M(i, 2)
-                iLq = VoltToTemp(TT, rs232.ADC_Offset(i, 1))
-                If iLq > -10 Then
-                    sText.Append(iLq.ToString("00.0;-0.0").PadLeft(5))
-                Else sText.Append(iLq.ToString("00.0;-000").PadLeft(5))
+                TempLq = VoltToTemp(TT, rs232.ADC_Offset(i, 1))
+                If TempLq > -10 Then
+                    sText.Append(TempLq.ToString("00.0;-0.0").PadLeft(5))
+                Else sText.Append(TempLq.ToString("00.0;-000").PadLeft(5))
                 End If
             End If
         Next i
@@ -387,13 +384,13 @@ Public Class Form1
     End Sub
 
     Private Function sDateTime(ByVal iDate As Long)
-        Dim dummy As Integer
+        Dim iTime As Integer
 
         ' iDate is yyMMddHHmm. The last four digits become "HH:mm", for example 0930 becomes
         ' "09:30", and the remaining six digits are shown as "yy/mm/dd".
-        dummy = iDate Mod 10000
+        iTime = iDate Mod 10000
         Dim HHmm As String
-        HHmm = dummy.ToString("00:00")
+        HHmm = iTime.ToString("00:00")
         ' Assigning the Double back to a Long rounds it. The HHmm fraction is at most .2359,
         ' so the rounding never carries into the date.
         iDate = iDate / 10000
@@ -408,7 +405,7 @@ Public Class Form1
         Dim i, j As Integer, iRecord As Integer, iLen As Integer
         Dim iProgressY As Integer
         Dim iDate0, iDate1 As Integer
-        Dim iAr, iLq As Single
+        Dim TempAr, TempLq As Single
         Dim Volt As Single
         Dim Time1 As String
         Dim Len0 As Long
@@ -438,30 +435,30 @@ Public Class Form1
             For i = 0 To iDevice - 1
                 If rs232.iSDL(i, 1) / 100 >= 1 Then
                     Volt = KEISU * Meas.M(i, 0)
-                    sVal.Append(" " & CStr(Volt.ToString("0.00")))
-                    sCSV.Append("," & CStr(Volt.ToString("0.00")))
+                    sVal.Append(" " & Volt.ToString("0.00"))
+                    sCSV.Append("," & Volt.ToString("0.00"))
                 End If
             Next i
             For i = 0 To iDevice - 1
                 If rs232.iSDL(i, 1) / 10 >= 1 Then
                     Volt = KEISU * Meas.M(i, 1)
-                    iAr = VoltToTemp(Volt, 500)
-                    sVal.Append(CStr(iAr.ToString("0.0;-0.0").PadLeft(5)))
-                    sCSV.Append("," & CStr(iAr.ToString(" 00.0;-00.0")))
+                    TempAr = VoltToTemp(Volt, 500)
+                    sVal.Append(TempAr.ToString("0.0;-0.0").PadLeft(5))
+                    sCSV.Append("," & TempAr.ToString(" 00.0;-00.0"))
                 End If
             Next i
             For i = 0 To rs232.iDevice - 1
                 If (rs232.iSDL(i, 1) Mod 10) = 1 Then
                     Volt = KEISU * Meas.M(i, 2)
-                    iLq = VoltToTemp(Volt, 500)
-                    sVal.Append(CStr(iLq.ToString(" 0.0;-0.0").PadLeft(5)))
-                    sCSV.Append("," & CStr(iLq.ToString(" 00.0;-00.0")))
+                    TempLq = VoltToTemp(Volt, 500)
+                    sVal.Append(TempLq.ToString(" 0.0;-0.0").PadLeft(5))
+                    sCSV.Append("," & TempLq.ToString(" 00.0;-00.0"))
                 End If
             Next i
             For i = 0 To iDevice - 1
                 Volt = KEISU * Meas.M(i, 3)
-                sVal.Append(CStr(Volt.ToString(" 0.00")))
-                sCSV.Append("," & CStr(Volt.ToString("0.00")))
+                sVal.Append(Volt.ToString(" 0.00"))
+                sCSV.Append("," & Volt.ToString("0.00"))
             Next i
             sVal.Append(vbNewLine)
             sCSV.Append(vbNewLine)
@@ -505,7 +502,7 @@ Public Class Form1
         Dim i, j As Integer, iRecord As Integer, iLen As Integer
         Dim iProgressY As Integer
         Dim iDate0, iDate1 As Integer
-        Dim iAr, iLq As Single
+        Dim TempAr, TempLq As Single
         Dim Volt As Single
         Dim Time1 As String = ""
         Dim Len0 As Long
@@ -535,27 +532,27 @@ Public Class Form1
             sCSV.Append("," & Time1)
             For i = 0 To iDevice - 1
                 If rs232.iSDL(i, 1) / 100 >= 1 Then
-                    sVal.Append(" " & CStr(Meas.M(i, 0).ToString("0.00")))
+                    sVal.Append(" " & Meas.M(i, 0).ToString("0.00"))
                     sCSV.Append("," & Meas.M(i, 0).ToString("0.00"))
                 End If
             Next i
             For i = 0 To iDevice - 1
                 If rs232.iSDL(i, 1) / 10 >= 1 Then
-                    iAr = VoltToTemp(Meas.M(i, 1), 500)
-                    sVal.Append(CStr(iAr.ToString("0.0;-0.0").PadLeft(5)))
-                    sCSV.Append("," & iAr.ToString(" 00.0;-00.0"))
+                    TempAr = VoltToTemp(Meas.M(i, 1), 500)
+                    sVal.Append(TempAr.ToString("0.0;-0.0").PadLeft(5))
+                    sCSV.Append("," & TempAr.ToString(" 00.0;-00.0"))
                 End If
             Next i
             For i = 0 To rs232.iDevice - 1
                 If (rs232.iSDL(i, 1) Mod 10) = 1 Then
-                    iLq = VoltToTemp(Meas.M(i, 2), 500)
-                    sVal.Append(iLq.ToString(" 0.0;-0.0").PadLeft(5))
-                    sCSV.Append("," & CStr(iLq.ToString(" 00.0;-00.0")))
+                    TempLq = VoltToTemp(Meas.M(i, 2), 500)
+                    sVal.Append(TempLq.ToString(" 0.0;-0.0").PadLeft(5))
+                    sCSV.Append("," & TempLq.ToString(" 00.0;-00.0"))
                 End If
             Next i
             For i = 0 To iDevice - 1
                 sVal.Append(Meas.M(i, 3).ToString(" 0.00"))
-                sCSV.Append("," & CStr(Meas.M(i, 3).ToString("0.00")))
+                sCSV.Append("," & Meas.M(i, 3).ToString("0.00"))
             Next i
             If j < iDate0 Then
                 j = j + 1
@@ -606,7 +603,7 @@ Public Class Form1
         Dim iDate1 As Integer
         Dim iTime1 As Integer
 
-        Dim ToDay As Integer = CInt(Format(Now, "HHmm"))
+        Dim iTime0 As Integer = CInt(Format(Now, "HHmm"))
         iDate0 = CInt(Format(Now, "yyMMdd"))
         iFlag = ss.IndexOf(vbNewLine)
         While iFlag >= 0
@@ -624,7 +621,7 @@ Public Class Form1
             iDate1 = CInt(Integer.Parse(Time1) / 10000)
 
             ' This is the same 24-hour cut as in MakeMeas, with And binding before Or.
-            If (iDate1 <= iDate0 - 2 Or iDate1 = iDate0 - 1 And iTime1 <= ToDay) Then
+            If (iDate1 <= iDate0 - 2 Or iDate1 = iDate0 - 1 And iTime1 <= iTime0) Then
                 ss = Microsoft.VisualBasic.Left(ss, iFlag)
                 Exit While
             End If
@@ -739,7 +736,7 @@ Public Class Form1
         Dim iDate1 As Integer
         Dim iTime1 As Integer
 
-        Dim ToDay As Integer = CInt(Format(Now, "HHmm"))
+        Dim iTime0 As Integer = CInt(Format(Now, "HHmm"))
         iDate0 = CInt(Format(Now, "yyMMdd"))
 
         iFlag = ss.IndexOf(vbNewLine)
@@ -763,7 +760,7 @@ Public Class Form1
             ' And binds tighter than Or. The text is cut at the first line dated two or more days
             ' back, or dated yesterday at or before the current HHmm, so roughly the last 24 hours
             ' are kept.
-            If iDate1 <= (iDate0 - 2) Or iDate1 = iDate0 - 1 And iTime1 <= ToDay Then
+            If iDate1 <= (iDate0 - 2) Or iDate1 = iDate0 - 1 And iTime1 <= iTime0 Then
                 ss = Microsoft.VisualBasic.Left(ss, iFlag)
                 Exit While
             End If
@@ -907,7 +904,7 @@ Public Class Form1
             cmdMCU.BackColor = Color.LightCoral
             tmrClock.Enabled = True
             vStart = Now
-            lblStartTime.Text = CStr(Format(vStart, "HH:mm MMM/dd"))
+            lblStartTime.Text = Format(vStart, "HH:mm MMM/dd")
             RecIni1()
             tmrComp.Enabled = True
         Else
@@ -1061,14 +1058,14 @@ Public Class Form1
     End Sub
 
     Private Sub MenuChart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuChart.Click
-        Dim ii As Integer
+        Dim iWidth As Integer
         Form3.StartPosition = FormStartPosition.Manual
         Form3.DesktopLocation = New System.Drawing.Point(0, 470)
 
         Form3.Text = "Chart"
         Form3.AutoScrollPosition = New Point(0, 0)
-        ii = Screen.PrimaryScreen.Bounds.Width
-        If ii < 1280 Then Form3.Size = New Drawing.Size(ii - 50, 240)
+        iWidth = Screen.PrimaryScreen.Bounds.Width
+        If iWidth < 1280 Then Form3.Size = New Drawing.Size(iWidth - 50, 240)
 
         Form3.Show()
     End Sub
@@ -1083,13 +1080,13 @@ Public Class Form1
         MenuSetup.Enabled = False
         MenuDelete.Enabled = False
 
-        Dim Tail, iCheck As Integer
+        Dim iChecked, iCheck As Integer
         For iCheck = 0 To 4
             If ckM(iCheck).Checked Then
-                Tail = Tail + 1
+                iChecked = iChecked + 1
             End If
         Next iCheck
-        If Tail = 0 Then MsgBox("Check one Measurement at least", MsgBoxStyle.Exclamation) : Exit Sub
+        If iChecked = 0 Then MsgBox("Check one Measurement at least", MsgBoxStyle.Exclamation) : Exit Sub
 
     End Sub
 
@@ -1175,7 +1172,7 @@ Public Class Form1
         ReDim BeeR.M(rs232.iDevice - 1, 3)
         Dim iI As Integer
         Dim bee_sum0, bee_sum1, bee_sum2, bee_sum3, iAD0, iAD1, iAD2, iAD3 As Single
-        Dim iLen, iC, iSL, iPos, iNum, iPacketC, iSnSum, iSnMax, iSN0, iSN1, iSN2, iSN3 As Integer
+        Dim iLen, iC, iSL, iPos, iNum, iPacketC, iSnMin, iSnMax, iSN0, iSN1, iSN2, iSN3 As Integer
         Dim PDateTime As System.DateTime
         Dim VTimeSpan As New TimeSpan(0, 1, 0)
 
@@ -1206,9 +1203,9 @@ Public Class Form1
             ' The four 2-byte samples start 15, 21, 27 and 33 characters after the marker, which
             ' is 5, 7, 9 and 11 bytes in. Their raw counts are summed over the frames in the
             ' buffer.
-            iSU0 = CInt(AD(sBuffer, iNum, 15))
-            If iPacketC = 0 Then iSnSum = iSU0
-            If iSU0 < iSnSum Then iSnSum = iSU0 '最小値
+            iSU0 = AD(sBuffer, iNum, 15)
+            If iPacketC = 0 Then iSnMin = iSU0
+            If iSU0 < iSnMin Then iSnMin = iSU0 '最小値
             If iSU0 > iSnMax Then iSnMax = iSU0 '最大値
             iSN0 = iSN0 + iSU0
             iSU1 = AD(sBuffer, iNum, 21)
@@ -1332,10 +1329,10 @@ Public Class Form1
     ''' This returns the mean count times KEISU as a Single. For example, a sum of 1024 over 2
     ''' packets gives 512 × KEISU.
     ''' </summary>
-    Public Function ADf(ByVal iSum3 As Integer, ByVal iPacket As Integer)
-        Dim diff As Single
-        diff = iSum3 / iPacket * KEISU
-        Return diff
+    Public Function ADf(ByVal iSum As Integer, ByVal iPacket As Integer)
+        Dim Volt As Single
+        Volt = iSum / iPacket * KEISU
+        Return Volt
     End Function
 
     Private Sub MenuXBeeSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -1668,10 +1665,7 @@ Public Class Form1
                 Form4.opt19200.Checked = True
                 Form4.msSerial.BaudRate = 19200
         End Select
-        Dim sModel As String
-        sModel = rs232.sDelimiter
-
-        Select Case sModel
+        Select Case rs232.sDelimiter
             Case "CRLF"
                 Form4.optCRLF.Checked = True
             Case "CR"
@@ -1825,7 +1819,7 @@ Public Class Form1
         frmMath1011.Show(Me)
     End Sub
 
-    Private Sub MenuXBee1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSetupXBee.Click
+    Private Sub MenuSetupXBee_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSetupXBee.Click
         Dim btty As Char
         Dim strPorts As String()
         Dim iLenCo As Integer
