@@ -10,11 +10,9 @@ Public Class Form1
     Const KEISU As Single = 0.0011730205733329058
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim err As Integer
         Dim iC As Integer
         Dim iMeasurement As Integer
         Dim sPath As String
-        Dim iFile As Integer
 
         ' These arrays are sized before Slip.bin and TDSrs232.bin are read, so they exist with
         ' these bounds when FileGet fills Data and rs232.
@@ -216,7 +214,7 @@ Public Class Form1
         Dim MinLq, MaxLq As Integer
         Dim MaxSn, MinSn As Integer
         Dim iDate As Integer
-        Dim VoltMax, VoltMin, VoltAr As Single
+        Dim VoltMax, VoltMin As Single
         Dim TempMax, TempMin As Single
         Dim MeasR1 As SOKUTEI_R1
         Dim sText As New System.Text.StringBuilder
@@ -334,7 +332,6 @@ Public Class Form1
     ''' afterwards.
     ''' </summary>
     Private Sub ListR1(ByVal RecMax As Integer, ByVal iFile As Integer, ByVal iDevice As Short)
-        Dim i As Integer
         Dim SN As Single
         Dim iRecord As Integer
         Dim iOldest As Integer
@@ -402,9 +399,9 @@ Public Class Form1
     ''' </summary>
     Private Sub ListR(ByVal RecMax As Integer, ByVal iFile As Integer, ByVal iDevice As Short)
         Dim SN As Single
-        Dim i, j As Integer, iRecord As Integer, iLen As Integer
+        Dim i As Integer, iRecord As Integer, iLen As Integer
         Dim iProgressY As Integer
-        Dim iDate0, iDate1 As Integer
+        Dim iDate1 As Integer
         Dim TempAr, TempLq As Single
         Dim Volt As Single
         Dim Time1 As String
@@ -503,7 +500,6 @@ Public Class Form1
         Dim iProgressY As Integer
         Dim iDate0, iDate1 As Integer
         Dim TempAr, TempLq As Single
-        Dim Volt As Single
         Dim Time1 As String = ""
         Dim Len0 As Long
 
@@ -643,7 +639,7 @@ Public Class Form1
     Private Sub MakeMeas2(ByVal RecMax As Integer, ByVal iFile As Integer)
         Dim i As Integer
         Dim iDate1, iDate0, iTime0, iTime1 As Integer
-        Dim ToDay, Yesterday, NowDate As String
+        Dim NowDate As String
         Dim MeasR1, R1 As New SOKUTEI_R1
         Dim sHead As New System.Text.StringBuilder
         Dim s As New System.Text.StringBuilder
@@ -776,7 +772,6 @@ Public Class Form1
 
     Private Function Label()
         Dim i As Integer
-        Const Maximum As Integer = 19
         Dim s As New System.Text.StringBuilder
         s.Append("Record yy/mm/dd;HH:mm")
         ' These are the same tests, in the same Ar, Lq, Sn, Bt order as Collect, so the header
@@ -870,7 +865,6 @@ Public Class Form1
         Dim iFile As Integer
         Dim iLen As Integer
         Dim RecordMax As Integer
-        Dim iCheck As Integer
         Dim MeasR1 As SOKUTEI_R1
         Dim Meas As SOKUTEI
         ReDim MeasR1.M(rs232.iDevice - 1, 3)
@@ -920,8 +914,6 @@ Public Class Form1
         'wRecordMax=end of
         Dim iFile As Integer 'File
         Dim iLen As Integer
-        Dim sPath As String 'File
-        Dim iCheck As Integer
         Dim Meas As SOKUTEI_R
         Dim MeasR1 As SOKUTEI_R1
         ReDim Meas.M(rs232.iDevice, 3)
@@ -1171,7 +1163,7 @@ Public Class Form1
         Dim iSU3 As Integer
         ReDim BeeR.M(rs232.iDevice - 1, 3)
         Dim iI As Integer
-        Dim bee_sum0, bee_sum1, bee_sum2, bee_sum3, iAD0, iAD1, iAD2, iAD3 As Single
+        Dim bee_sum0, bee_sum1, bee_sum2, bee_sum3 As Single
         Dim iLen, iC, iSL, iPos, iNum, iPacketC, iSnMin, iSnMax, iSN0, iSN1, iSN2, iSN3 As Integer
         Dim PDateTime As System.DateTime
         Dim VTimeSpan As New TimeSpan(0, 1, 0)
@@ -1637,8 +1629,6 @@ Public Class Form1
 
     Private Sub MenuMCU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuMCU.Click
         Dim iSpeed As Integer
-        Dim iParity As Integer
-        Dim iStop As Integer
         Dim sCOM As String
         Dim strPorts As String()
         Dim iC As Integer
@@ -1825,12 +1815,8 @@ Public Class Form1
         Dim iLenCo As Integer
         Dim iEnd As Integer
         Dim iCoord As Integer
-        Dim sEndSN As String
         Dim sENL As String
-        Dim iLenMac As Integer
-        Dim sLine As String
-        Dim iEN As Integer
-        Dim i, iDevice As Integer
+        Dim i As Integer
 
         strPorts = System.IO.Ports.SerialPort.GetPortNames()
         Form7.lstCOMz.Items.Clear() 'XBeeCOM
