@@ -4,7 +4,6 @@ Imports System.IO.Ports
 Public Class Form4
     Dim start_time
     Dim iEvent As Integer
-    Private Property UriComponents As Object
     ''' <summary>
     ''' Each field is checked on its own. A rejected field keeps its old rs232 value while the rest
     ''' are still saved. lstGain, lstADC and lstMeas each need a selected item; with no port picked
@@ -15,9 +14,9 @@ Public Class Form4
         Dim val_IdleTime As Integer
         Dim sPath, sKey As String
         Dim iVal, no As Integer
-        Dim lVal As Single
+        Dim fVal As Single
 
-        val_IdleTime = CType(Val(Trim(txtIdle.Text)), System.Int32)
+        val_IdleTime = Val(Trim(txtIdle.Text))
         If val_IdleTime <= 0 Then
             MsgBox("Illegal number: " & val_IdleTime, MsgBoxStyle.Exclamation)
         Else
@@ -34,7 +33,7 @@ Public Class Form4
             rs232.sPath = sPath
         End If
 
-        iVal = CType(Val(Trim(txtSampling.Text)), System.Int32)
+        iVal = Val(Trim(txtSampling.Text))
         ' Accepted range is 1 to 32767.
         If iVal < 1 Then
             MsgBox("Input larger than 1" & vbCrLf & "Immediate sampling period:" & iVal, MsgBoxStyle.Exclamation)
@@ -58,18 +57,18 @@ Public Class Form4
             rs232.sFlow = "None"
         End If
 
-        lVal = CSng(Val(Trim(txtK.Text)))
+        fVal = Val(Trim(txtK.Text))
 
-        If lVal <= 0 Then
-            MsgBox("Input positive for Gain:" & vbCrLf & lVal, MsgBoxStyle.Exclamation)
+        If fVal <= 0 Then
+            MsgBox("Input positive for Gain:" & vbCrLf & fVal, MsgBoxStyle.Exclamation)
         Else
-            lstGain.Items(lstGain.SelectedIndex) = lVal
+            lstGain.Items(lstGain.SelectedIndex) = fVal
             For no = 0 To 3
-                rs232.Gain(no) = CSng(lstGain.Items(no))
+                rs232.Gain(no) = lstGain.Items(no)
             Next no
         End If
 
-        iVal = CType(Val(Trim(txtADC.Text)), System.Int32)
+        iVal = Val(Trim(txtADC.Text))
         lstADC.Items(lstADC.SelectedIndex) = iVal
         rs232.ADC_Offset(lstADC.SelectedIndex, 0) = iVal
 
@@ -80,7 +79,7 @@ Public Class Form4
 
         rs232.Flat = ckFlat.Checked
         rs232.sCom = CStr(lstCOM.SelectedItem)
-        rs232.iMeasurement = CType(lstMeas.SelectedItem, Integer)
+        rs232.iMeasurement = lstMeas.SelectedItem
 
         ' Writes rs232 as record 1 of a random-access file in the current folder, with the record
         ' length taken from the structure.
@@ -346,7 +345,7 @@ Public Class Form4
             Else
                 tmr1.Enabled = True
                 Send()
-                M = CType((Measu()), Single())
+                M = Measu()
             End If
         Else
             flagStop = 1
@@ -427,13 +426,13 @@ Public Class Form4
             Application.DoEvents()
             If flagStop = 1 Then Return M
         Loop
-        Meas.iMeasurement = CShort(txtInputData.Lines(0))
+        Meas.iMeasurement = txtInputData.Lines(0)
         If Meas.iMeasurement <> rs232.iMeasurement Then
             MsgBox("Transmission error", MsgBoxStyle.Critical)
         End If
 
         If InStr(txtInputData.Lines(1), ":", CompareMethod.Binary) <> 0 Then
-            Meas.iDate = CLng(Val(txtInputData.Lines(1)))
+            Meas.iDate = Val(txtInputData.Lines(1))
         End If
         txtGain.Text = ""
         For no = 1 To Meas.iMeasurement
@@ -452,9 +451,9 @@ Public Class Form4
                 ' ADC offset is added as mV converted to V. For example, raw 512 with gain 2 and
                 ' offset 400 gives 2.502 V / 2 + 0.4 = 1.651 V. Otherwise M keeps the plain Val of
                 ' the line.
-                Volts = CSng((Val(sVal) / 1023 * 5))
+                Volts = Val(sVal) / 1023 * 5
                 'ADCoffset(mV to V)
-                M(no - 1) = CSng(Volts / rs232.Gain(no - 1) + (rs232.ADC_Offset(no - 1, 0)) / 1000)
+                M(no - 1) = Volts / rs232.Gain(no - 1) + rs232.ADC_Offset(no - 1, 0) / 1000
 
                 sVal = Format(M(no - 1), "0.#00")
                 txtGain.AppendText(sVal)
@@ -532,10 +531,10 @@ Public Class Form4
 
             If flagStop = 1 Then Exit Do
             If minute_now = control_time Then
-                iPhase = CType(minute_now Mod rs232.iSamplingSYNC, Integer)
+                iPhase = minute_now Mod rs232.iSamplingSYNC
                 If iPhase = 0 Then
                     Send()
-                    M = CType((Measu()), Single())
+                    M = Measu()
                     MeasZero()
                     NowTime = Now
                 End If
@@ -569,7 +568,7 @@ Public Class Form4
         If iEvent = rs232.iSampling Then
             Send()
             lblElapsed.Text = Format(DateDiff("n", start_time, Now) / 60, "0.000")
-            Dim M As Single() = CType((Measu()), Single())
+            Dim M As Single() = Measu()
             MeasZero()
             iEvent = 0
         End If
@@ -605,13 +604,13 @@ Public Class Form4
     ''' <summary>
     ''' Takes effect on click, and is stored in the file on Save.
     ''' </summary>
-    Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstSampling.Click
+    Private Sub lstSampling_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstSampling.Click
         rs232.iSamplingSYNC = CInt(lstSampling.SelectedItem)
     End Sub
     Private Sub lstGain_Click(sender As Object, e As EventArgs) Handles lstGain.Click
-        txtK.Text = CType(lstGain.SelectedItem, String)
+        txtK.Text = lstGain.SelectedItem
     End Sub
-    Private Sub Form1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Form4_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If msSerial.IsOpen = True Then msSerial.Close()
     End Sub
     ''' <summary>
