@@ -28,13 +28,11 @@ Public Class frmMath1011
 
         ' Length is in KB, so 64 allows 65536 characters.
         Form1.txtSlip.MaxLength = Data.Length * 1024
-        Dim K As Integer
-        K = cklstTemp.SelectedIndex
-        Dim BBB As Integer
+        Dim iChannel As Integer
+        iChannel = cklstTemp.SelectedIndex
         ' SelectedIndex is -1 when no channel is selected, and then no offset is stored.
-        If K <= 4 And K >= 0 Then
-            BBB = Trim(lblOffset.Text)
-            Data.Offset(K) = BBB
+        If iChannel <= 4 And iChannel >= 0 Then
+            Data.Offset(iChannel) = Trim(lblOffset.Text)
         End If
         Dim PutFileNumber As Integer
         PutFileNumber = FreeFile()
@@ -63,20 +61,20 @@ Public Class frmMath1011
         End If
     End Sub
     Private Sub cmdOffset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOffset.Click
-        Dim BBB As Integer
-        BBB = Convert.ToInt32(NumericUpDown1.Value)
-        lblOffset.Text = BBB
+        Dim iOffset As Integer
+        iOffset = Convert.ToInt32(NumericUpDown1.Value)
+        lblOffset.Text = iOffset
         Select Case cklstTemp.SelectedIndex
             Case 0
                 ' Str puts a leading space before a positive number, so 500 shows as "Offset: M1
                 ' 500".
-                grpTemp.Text = "Offset: M1" & Str(BBB)
+                grpTemp.Text = "Offset: M1" & Str(iOffset)
             Case 1
-                grpTemp.Text = "Offset: M2" & Str(BBB)
+                grpTemp.Text = "Offset: M2" & Str(iOffset)
             Case 2
-                grpTemp.Text = "Offset: M3" & Str(BBB)
+                grpTemp.Text = "Offset: M3" & Str(iOffset)
             Case 3
-                grpTemp.Text = "Offset: M4" & Str(BBB)
+                grpTemp.Text = "Offset: M4" & Str(iOffset)
         End Select
     End Sub
 
