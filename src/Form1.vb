@@ -6,12 +6,10 @@ Public Class Form1
     Dim XBeeM(19, 3) As Single
     Dim XBeeMR(3, 3) As Integer
     Dim BeeR As SOKUTEI_R1
-    Dim response As Microsoft.VisualBasic.MsgBoxResult
     Const KEISU As Single = 0.0011730205733329058
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim iC As Integer
-        Dim iMeasurement As Integer
         Dim sPath As String
 
         ' These arrays are sized before Slip.bin and TDSrs232.bin are read, so they exist with
@@ -110,8 +108,6 @@ Public Class Form1
             rs232.sDelimiter = Trim(rs232.sDelimiter)
             rs232.sFlow = Trim(rs232.sFlow)
             rs232.sComZ = Trim(rs232.sComZ)
-
-            iMeasurement = rs232.iDevice
         Else : rs232.sCom = "COM1"
             rs232.sSpeed = "9600"
             rs232.iMeasurement = 1
@@ -639,7 +635,6 @@ Public Class Form1
     Private Sub MakeMeas2(ByVal RecMax As Integer, ByVal iFile As Integer)
         Dim i As Integer
         Dim iDate1, iDate0, iTime0, iTime1 As Integer
-        Dim NowDate As String
         Dim MeasR1, R1 As New SOKUTEI_R1
         Dim sHead As New System.Text.StringBuilder
         Dim s As New System.Text.StringBuilder
@@ -647,7 +642,6 @@ Public Class Form1
         sHead = Label()  'Record mmddhhmm XM1 XM2 XM3 M4
         s.Append(sHead)
         FileGet(iFile, MeasR1, RecMax)
-        NowDate = sDateTime(MeasR1.iDate)
         iDate1 = CInt(MeasR1.iDate / 10000)
         iTime0 = MeasR1.iDate Mod 10000
         ' iDate1 is yyMMdd and iDate0 is its MMdd. The day for comparison is iDate0 Mod 100.
@@ -657,7 +651,6 @@ Public Class Form1
             If s.Length > txtSlip.MaxLength Then Exit For
 
             FileGet(iFile, MeasR1, i)
-            NowDate = sDateTime(MeasR1.iDate)
             iDate1 = CInt(MeasR1.iDate / 10000)
             iTime1 = MeasR1.iDate Mod 10000
             iDate0 = iDate1 Mod 10000
@@ -866,9 +859,7 @@ Public Class Form1
         Dim iLen As Integer
         Dim RecordMax As Integer
         Dim MeasR1 As SOKUTEI_R1
-        Dim Meas As SOKUTEI
         ReDim MeasR1.M(rs232.iDevice - 1, 3)
-        ReDim Meas.M(19, 3)
         RecordMax = Val(Trim(txtShow.Text))
         If RecordMax <= 0 Then
             MsgBox("Illegal number : " & CStr(RecordMax), MsgBoxStyle.Exclamation)
@@ -914,9 +905,7 @@ Public Class Form1
         'wRecordMax=end of
         Dim iFile As Integer 'File
         Dim iLen As Integer
-        Dim Meas As SOKUTEI_R
         Dim MeasR1 As SOKUTEI_R1
-        ReDim Meas.M(rs232.iDevice, 3)
         ReDim MeasR1.M(rs232.iDevice - 1, 3)
         Dlog.FileName = ""
         Dlog.Filter = "Slip Data (*.dat)|*.dat"
@@ -1166,7 +1155,6 @@ Public Class Form1
         Dim bee_sum0, bee_sum1, bee_sum2, bee_sum3 As Single
         Dim iLen, iC, iSL, iPos, iNum, iPacketC, iSnMin, iSnMax, iSN0, iSN1, iSN2, iSN3 As Integer
         Dim PDateTime As System.DateTime
-        Dim VTimeSpan As New TimeSpan(0, 1, 0)
 
         Dim sBuffer As String, sSourceAddress As String, Received As String
 
@@ -1456,7 +1444,6 @@ Public Class Form1
         Form5.mtxPort.Text = Trim(CStr(Data.iPort))
         Form5.ckSSL.Checked = Data.SSL
         Form5.txtLimit.Text = Data.Header
-        Dim array1 As New System.Collections.ArrayList
         Dim sFileLimit As String = "Slip21-Limiter.txt"
         Dim data1 As New DataTable
         data1.Columns.Add(New DataColumn("No", GetType(Integer)))
@@ -1499,10 +1486,8 @@ Public Class Form1
         Dim iLen As Integer
         Dim iCF As Integer
 
-        Dim MeasDU As SOKUTEI
         Dim MeasR As SOKUTEI_R
         Dim MeasR1 As SOKUTEI_R1
-        ReDim MeasDU.M(3, 3)
         ReDim MeasR.M(3, 3)
         Dim [iF], iC, iC1, iRec As Integer
 
@@ -1585,7 +1570,6 @@ Public Class Form1
 
     Private Sub MenuCorrect_Click(sender As Object, e As System.EventArgs) Handles MenuCorrect.Click
         Dim i As Integer = 0
-        Dim listofArray As New System.Collections.ArrayList(New Integer() {1, 2})
         Dim data1 As New DataTable
 
         data1.Columns.Add(New DataColumn("No", GetType(Integer)))
