@@ -111,8 +111,8 @@ Public Class Form1
         Else : rs232.sCom = "COM1"
             rs232.sSpeed = "9600"
             rs232.iMeasurement = 1
-            rs232.sPath = (CurDir())
-            rs232.iIdleTime = (50)
+            rs232.sPath = CurDir()
+            rs232.iIdleTime = 50
             rs232.Flat = True
             rs232.iSampling = 1
             rs232.iSamplingSYNC = 1
@@ -606,7 +606,7 @@ Public Class Form1
             If iFlag > ss.Length - 9 Then Exit While
             ' In the CSV lines, the record number is followed by a comma instead of a space, so
             ' the date again starts 9 characters in. Here it is 10 unbroken digits.
-            Dim Time1 As String = (ss.Substring(iFlag + 9, 10))
+            Dim Time1 As String = ss.Substring(iFlag + 9, 10)
             iTime1 = Integer.Parse(Time1) Mod 10000
             ' The HHmm part makes the fraction at most .2359, so CInt's rounding never carries
             ' into the date.
@@ -742,7 +742,7 @@ Public Class Form1
             ' Each data line in the listing starts with the 2-character line break, a 6-digit
             ' record number and a space, so the date starts 9 characters in. The 11 characters are
             ' "yyMMdd HHmm", with the space that List and ListR insert.
-            Dim Time1 As String = (ss.Substring(iFlag + 9, 11))
+            Dim Time1 As String = ss.Substring(iFlag + 9, 11)
             Time1 = Time1.Replace(" ", "")
             iTime1 = Integer.Parse(Time1) Mod 10000
             iDate1 = CInt(Integer.Parse(Time1) / 10000)
