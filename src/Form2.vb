@@ -1,4 +1,3 @@
-Imports System.IO.Ports
 ''' <summary>
 ''' Toggles receiving: an open port is closed and the run state is undone; otherwise the port is set
 ''' up and opened.

@@ -1,5 +1,4 @@
 Option Explicit On
-Imports System.IO.Ports
 
 Public Class Form4
     Dim start_time
