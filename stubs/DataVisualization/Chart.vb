@@ -1,7 +1,6 @@
 ' Stand-in for the chart control of System.Windows.Forms.DataVisualization: Mono ships that
 ' assembly as an empty shell, so Form3 could not be created. It holds only the members Form3 uses
 ' and draws no series; SaveImage writes the control's own picture.
-Imports System.Collections.ObjectModel
 
 Namespace System.Windows.Forms.DataVisualization.Charting
 

@@ -2,8 +2,6 @@
 ' loads the program named on the command line, runs its entry point, and meanwhile, from a
 ' background thread as .NET's own runtime does, raises DataReceived on every open SerialPort
 ' held by an open form whenever bytes wait. It names no member of the program.
-Imports System.IO.Ports
-Imports System.Reflection
 
 Module Program
     Function Main(ByVal args As String()) As Integer

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' Drives the program as a user does: a fresh working folder, the program's default form
